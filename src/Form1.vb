@@ -197,9 +197,9 @@ Public Class Form1
             End If
 
             ' "#" becomes "&H" so Val reads the colour as hex. For example, "#AAAAAA" gives
-            ' 11184810.
+            ' 11184810, drawn opaque.
             Dim lRGB As Long = CType(Conversion.Val(sFontRGB.Replace("#", "&H")), Long)
-            .ForeColor = Color.FromArgb(CInt(lRGB))
+            .ForeColor = Color.FromArgb(255, Color.FromArgb(CInt(lRGB)))
         End With
     End Sub
     ' *********************************************************************************
@@ -265,7 +265,7 @@ Public Class Form1
         _dMinReportedHgt = pelritoUtils.ToDouble(getLocalSettings("PuttMinReportedHgtChange", "0.01"))
         _sMinReportedLabel = getLocalSettings("PuttLevelLabel", "Level")
         _dMinReportedBreak = pelritoUtils.ToDouble(getLocalSettings("PuttMinReportedBreak", "0.01"))
-        _sStraightBreakText = getLocalSettings("PuttStraightLabel", "Level")
+        _sStraightBreakText = getLocalSettings("PuttStraightLabel", "Straight")
 
         ' main window positions
         sTemp = getLocalSettings(sLayoutMode & "PuttFramePos", "FullScreen")
@@ -846,7 +846,7 @@ Public Class Form1
         If System.IO.File.Exists(sFile) Then
             picUpDown.Visible = True
             If Not _bSupressArrow Then
-                picUpDown.Image = New Bitmap(sFile)
+                picUpDown.Image = New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(sFile)))
             End If
         End If
         ' The arrow sits just right of the label it belongs to, 10 pixels below its top.

@@ -5,16 +5,16 @@ Public Class frmSettings
     Public _isDisposed As Boolean = False
 
     Private Function getLocalSettings(ByVal s As String) As String
-        Dim sFile As String = kmtUtils.getAppPath & "\PuttFrameResources\PuttFrameSettings.txt"
-        Return kmtUtils.GetSetting(s, sFile, -1)
+        Dim sFile As String = pelritoUtils.getAppPath & "\PuttFrameResources\PuttFrameSettings.txt"
+        Return pelritoUtils.GetSetting(s, sFile, -1)
     End Function
     Private Sub setLocalSettings(ByVal s As String, ByVal v As String)
-        Dim sFile As String = kmtUtils.getAppPath & "\PuttFrameResources\PuttFrameSettings.txt"
-        kmtUtils.SetSetting(s, v, sFile)
+        Dim sFile As String = pelritoUtils.getAppPath & "\PuttFrameResources\PuttFrameSettings.txt"
+        pelritoUtils.SetSetting(s, v, sFile)
     End Sub
 
     Private Sub LoadCombos(ByVal cbo As ComboBox, ByVal sOptions As String)
-        Dim sSplit As String() = sOptions.Split(",", StringSplitOptions.None)
+        Dim sSplit As String() = sOptions.Split(","c)
         cbo.Items.Clear()
 
         For Each sVal As String In sSplit
@@ -59,7 +59,7 @@ Public Class frmSettings
         If cboLine1.Enabled = False Then Exit Sub
 
         ' Only field 0 of the selected text, split on "-", is stored, trimmed.
-        sThis = kmtUtils.getCSVField(0, cboLine1.Text, "-").Trim
+        sThis = pelritoUtils.getCSVField(0, cboLine1.Text, "-").Trim
         setLocalSettings("LayoutMode", sThis)
 
         RaiseEvent eRefreshSettings("ALL")
