@@ -505,6 +505,14 @@ Public Class Form1
             ' The handler is attached only when a window is created, so RefreshSettings is never
             ' subscribed twice to the same window.
             AddHandler _frmSettings.eRefreshSettings, AddressOf Me.RefreshSettings
+            ' The settings window's nudge panel takes the place of this form's hidden one, so its
+            ' arrows run lblLft_Click ... lblDn_Click with its Play/Profile and Move choices.
+            lblControl = _frmSettings.lblControl
+            chkMove = _frmSettings.chkMove
+            lblLft = _frmSettings.lblLft
+            lblUp = _frmSettings.lblUp
+            lblRgt = _frmSettings.lblRgt
+            lblDn = _frmSettings.lblDn
         End If
 
         If Not _frmSettings.Visible Then
