@@ -560,7 +560,7 @@ Public Class Form1
         iPosS = iPosS + 1
 
         ' Find the end of the tag
-        iPosE = sContents.IndexOf("<", iPosS + 1)
+        iPosE = sContents.IndexOf("<", iPosS)
         If iPosE = -1 Then Return ""
 
         sVal = sContents.Substring(iPosS, iPosE - iPosS)

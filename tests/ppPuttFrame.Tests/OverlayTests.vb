@@ -22,6 +22,10 @@ Public Class OverlayTests
             Assert.Equal(Color.FromArgb(255, 255, 0, 0), f.lblV2.ForeColor)
             Assert.Equal(ContentAlignment.TopCenter, f.lblH2.TextAlign)
             Assert.Equal(14.0F, f.lblH2.Font.Size)
+            ' An element with an empty value shows as empty.
+            IO.File.WriteAllText(o.Dir & "/SinglePutt.xml", "<PUTT><ROUNDNAME></ROUNDNAME><HOLENUM>Hole 3</HOLENUM></PUTT>")
+            Overlay.Pump(300)
+            Assert.Equal("", f.lblV1.Text)
         End Using
     End Sub
 
