@@ -229,7 +229,7 @@ Public Class Form1
 
         ' Main form position
         s = Me.Top & "," & Me.Left & "," & Me.Width & "," & Me.Height
-        setLocalSettings("PuttFramePos", s)
+        setLocalSettings("Layout" & _sLayoutMode & "PuttFramePos", s)
 
         ' Hole 1
         s = picHole.Top & "," & picHole.Left & "," & picHole.Width & "," & picHole.Height
@@ -388,7 +388,9 @@ Public Class Form1
         ' Background
         sTemp = getLocalSettings(sLayoutMode & "PuttFrameBkgnd", "")
         If sTemp <> "" And System.IO.File.Exists(sTemp) Then
+            Dim imgOld As Image = Me.BackgroundImage
             Me.BackgroundImage = New Bitmap(sTemp)
+            If Not imgOld Is Nothing Then imgOld.Dispose()
         End If
 
         ' Monitor file
@@ -639,7 +641,7 @@ Public Class Form1
 
         Dim sStimpNum As String = getLocalSettings("STIMP", "")
         If sStimpNum = "" Then
-            Return ""
+            Return 0.0
         End If
 
         If sInitialConditions = "" Then Return 100.0
@@ -663,7 +665,8 @@ Public Class Form1
         If dExpectedSpeed = 0.0 Then Return 100.0
 
         ' Field 4 of the first shot line is compared to the table speed. For example, 2.0 against
-        ' 2.5 gives 80%. A missing table gives 0, and missing conditions or a zero speed give 100.
+        ' 2.5 gives 80%. A missing STIMP or table gives 0, and missing conditions or a zero speed
+        ' give 100.
         Dim dPercent As Double = (dExpectedSpeed / t) * 100
         Return dPercent
 

@@ -49,6 +49,12 @@ Public Class PuttDisplayTests
             o.Putt("Hole 1", "0")
             Assert.Equal("100.0%", o.Form.lblH1.Text)
         End Using
+        ' With no STIMP the strength reads 0 and the labels after it are still drawn.
+        Using o As New Overlay("$FORMATEDSTRENGTH$,After", "STIMP=")
+            o.Putt("Hole 1", "0", "0,0,0,0,2.196", "0,3.048,0,0,0")
+            Assert.Equal("0.0%", o.Form.lblH1.Text)
+            Assert.Equal("After", o.Form.lblV1.Text)
+        End Using
     End Sub
 
     <Fact>
