@@ -338,9 +338,9 @@ Public Class Form1
             lblH2.Left = pelritoUtils.getCSVFieldI(0, sTemp, ",")
             lblH2.Width = pelritoUtils.getCSVFieldI(2, sTemp, ",")
 
-            lblv2.Top = lblH2.Top
-            lblv2.Left = lblH2.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
-            lblv2.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
+            lblV2.Top = lblH2.Top
+            lblV2.Left = lblH2.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
+            lblV2.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
 
             sLabelStyle = getLocalSettings(sLayoutMode & "PuttFrameLabelsFonts2", "")
             If sLabelStyle <> "" Then
@@ -356,9 +356,9 @@ Public Class Form1
             lblH3.Left = pelritoUtils.getCSVFieldI(0, sTemp, ",")
             lblH3.Width = pelritoUtils.getCSVFieldI(2, sTemp, ",")
 
-            lblv3.Top = lblH3.Top
-            lblv3.Left = lblH3.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
-            lblv3.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
+            lblV3.Top = lblH3.Top
+            lblV3.Left = lblH3.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
+            lblV3.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
 
             sLabelStyle = getLocalSettings(sLayoutMode & "PuttFrameLabelsFonts3", "")
             If sLabelStyle <> "" Then
@@ -374,9 +374,9 @@ Public Class Form1
             lblH4.Left = pelritoUtils.getCSVFieldI(0, sTemp, ",")
             lblH4.Width = pelritoUtils.getCSVFieldI(2, sTemp, ",")
 
-            lblv4.Top = lblH4.Top
-            lblv4.Left = lblH4.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
-            lblv4.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
+            lblV4.Top = lblH4.Top
+            lblV4.Left = lblH4.Left + pelritoUtils.getCSVFieldI(2, sTemp, ",")
+            lblV4.Width = pelritoUtils.getCSVFieldI(3, sTemp, ",")
 
             sLabelStyle = getLocalSettings(sLayoutMode & "PuttFrameLabelsFonts4", "")
             If sLabelStyle <> "" Then
