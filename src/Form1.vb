@@ -608,11 +608,11 @@ Public Class Form1
     ' *********************************************************************************
     ' *********************************************************************************
     Private Function FormatedinFeet(dInM As Double, dMaxDistToIncludeInches As Double) As String
-        Dim sScript As String = "ꜰᴛ"
+        Dim sFt As String = "ꜰᴛ"
         Dim sIn As String = "ɪɴ"
         ' Small-capital units are used unless SUBSCRIPT is exactly "False".
         If getLocalSettings("SUBSCRIPT", "") = "False" Then
-            sScript = "FT"
+            sFt = "FT"
             sIn = "IN"
         End If
 
@@ -620,7 +620,7 @@ Public Class Form1
 
         ' if too long then no re round
         If Math.Abs(dInFt) > dMaxDistToIncludeInches Then
-            Return dInFt.ToString("0") & sScript
+            Return dInFt.ToString("0") & sFt
         End If
 
         ' round down and get inches
@@ -628,9 +628,9 @@ Public Class Form1
             Return (dInFt * 12).ToString(0) & sIn
         End If
 
-        Dim dFt As Double = dInFt - Math.Floor(dInFt)
-        Dim dIn As Double = dFt * 12
-        Return (Math.Floor(dInFt)).ToString("0") & sScript & " " & dIn.ToString(0) & sIn
+        Dim dFtFraction As Double = dInFt - Math.Floor(dInFt)
+        Dim dIn As Double = dFtFraction * 12
+        Return (Math.Floor(dInFt)).ToString("0") & sFt & " " & dIn.ToString(0) & sIn
     End Function
 
     ' *********************************************************************************
@@ -654,20 +654,20 @@ Public Class Form1
         If Not System.IO.File.Exists(sFile) Then Return 0.0
 
         Dim sLines() As String = IO.File.ReadAllLines(sFile)
-        Dim sHole As String = sLines(idx)
+        Dim sTableLine As String = sLines(idx)
 
         ' load data from line
         Dim i As Integer = CInt(14.0 - CDbl(sStimp))
-        Dim t As Double = pelritoUtils.getCSVFieldN(i, sHole, ",")
+        Dim dTableSpeed As Double = pelritoUtils.getCSVFieldN(i, sTableLine, ",")
 
         ' Compare speed
-        Dim dExpectedSpeed As Double = pelritoUtils.getCSVFieldN(4, sInitialConditions, ",")
-        If dExpectedSpeed = 0.0 Then Return 100.0
+        Dim dShotSpeed As Double = pelritoUtils.getCSVFieldN(4, sInitialConditions, ",")
+        If dShotSpeed = 0.0 Then Return 100.0
 
         ' Field 4 of the first shot line is compared to the table speed. For example, 2.0 against
         ' 2.5 gives 80%. A missing STIMP or table gives 0, and missing conditions or a zero speed
         ' give 100.
-        Dim dPercent As Double = (dExpectedSpeed / t) * 100
+        Dim dPercent As Double = (dShotSpeed / dTableSpeed) * 100
         Return dPercent
 
     End Function
@@ -729,10 +729,10 @@ Public Class Form1
             ' Put the length (default is in mm) in feet and tailor the display to suit length
             Dim dLength As Double
             dLength = pelritoMaths.CalcTotalLength(ptsShotPath, False)
-            Dim dLengthInM As Double = mtoft(dLength)
+            Dim dLengthInFt As Double = mtoft(dLength)
 
             ' The value passed is in feet, rounded to pick the table line.
-            Dim dPercent As Double = CalcShotStrength(Math.Round(dLengthInM), _sPuttInitialConditions)
+            Dim dPercent As Double = CalcShotStrength(Math.Round(dLengthInFt), _sPuttInitialConditions)
 
             sRetVal = dPercent.ToString("0.0") & "%"
             Return sRetVal
