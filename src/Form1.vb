@@ -77,18 +77,8 @@ Public Class Form1
         ' see-through. It uses the current sizes and positions, so it has to run again after the
         ' form or either box moves or resizes.
         Dim gPath As System.Drawing.Drawing2D.GraphicsPath = New System.Drawing.Drawing2D.GraphicsPath()
-        Dim x, y, w, h As Integer
-        y = picHole.Top
-        x = picHole.Left
-        w = picHole.Width
-        h = picHole.Height
-        gPath.AddRectangle(New Rectangle(x, y, w, h))
-
-        y = picHole2.Top
-        h = picHole2.Height
-        x = picHole2.Left
-        w = picHole2.Width
-        gPath.AddRectangle(New Rectangle(x, y, w, h))
+        gPath.AddRectangle(picHole.Bounds)
+        gPath.AddRectangle(picHole2.Bounds)
 
         ' The region is in window coordinates and the picture box rectangles are in client
         ' coordinates. They line up only because Form1_Load removes the border.
@@ -101,8 +91,7 @@ Public Class Form1
     ' *********************************************************************************
     Private Sub ClearFormHoles()
         ' A region covering the whole form leaves no see-through areas.
-        Dim region As Region = New Region(New Rectangle(Point.Empty, Me.Size))
-        Me.Region = region
+        Me.Region = New Region(New Rectangle(Point.Empty, Me.Size))
     End Sub
 
     ' *********************************************************************************
@@ -211,7 +200,7 @@ Public Class Form1
     End Sub
     ' *********************************************************************************
     ' *********************************************************************************
-    Private Sub OutlineLabels(bOutline)
+    Private Sub OutlineLabels(bOutline As Boolean)
         For i As Integer = 0 To 7
             Dim lbl As Label = CType(GetNumberedControl(i), Label)
             If bOutline Then
@@ -250,7 +239,6 @@ Public Class Form1
         Me.SuspendLayout()
 
         ' sure arrow is not displayed
-        picUpDown.Visible = False
         picUpDown.Visible = False
 
         ' Get layout details
@@ -550,7 +538,6 @@ Public Class Form1
 
         Dim iPosF As Integer
         Dim iPosS, iPosE As Integer
-        Dim sVal As String
 
         ' Locate the tag
         iPosF = sContents.IndexOf(sField)
@@ -565,18 +552,17 @@ Public Class Form1
         iPosE = sContents.IndexOf("<", iPosS)
         If iPosE = -1 Then Return ""
 
-        sVal = sContents.Substring(iPosS, iPosE - iPosS)
-        Return sVal
+        Return sContents.Substring(iPosS, iPosE - iPosS)
 
     End Function
 
     ' *********************************************************************************
     ' *********************************************************************************
-    Private Function ReadShotPath(sShotPath) As List(Of pelritoMaths.dPT3d)
+    Private Function ReadShotPath(sShotPath As String) As List(Of pelritoMaths.dPT3d)
 
         Dim ptsShot As New List(Of pelritoMaths.dPT3d)
 
-        Dim sInputLines As List(Of String) = pelritoUtils.ReadAllLines(CType(sShotPath, String))
+        Dim sInputLines As List(Of String) = pelritoUtils.ReadAllLines(sShotPath)
 
         ' loop line by line the input file
         For Each sLine As String In sInputLines
@@ -601,8 +587,7 @@ Public Class Form1
     ' *********************************************************************************
     Private Function mtoft(dInM As Double) As Double
         ' 1 m is 3.28084 ft, so 2 m gives 6.56 ft.
-        Dim dInFt As Double = dInM * 3.28084
-        Return dInFt
+        Return dInM * 3.28084
     End Function
 
     ' *********************************************************************************
@@ -625,12 +610,12 @@ Public Class Form1
 
         ' round down and get inches
         If Math.Abs(dInFt) < 1.5 Then
-            Return (dInFt * 12).ToString(0) & sIn
+            Return (dInFt * 12).ToString("0") & sIn
         End If
 
         Dim dFtFraction As Double = dInFt - Math.Floor(dInFt)
         Dim dIn As Double = dFtFraction * 12
-        Return (Math.Floor(dInFt)).ToString("0") & sFt & " " & dIn.ToString(0) & sIn
+        Return (Math.Floor(dInFt)).ToString("0") & sFt & " " & dIn.ToString("0") & sIn
     End Function
 
     ' *********************************************************************************
@@ -646,7 +631,6 @@ Public Class Form1
 
         If sInitialConditions = "" Then Return 100.0
 
-        Dim sStimp As String = CType(pelritoUtils.ToInt(sStimpNum), String)
 
         ' load all the data and find requested line
         Dim sFile As String = pelritoUtils.getAppPath() & "\PuttFrameResources\Putt Strength.csv"
@@ -657,8 +641,8 @@ Public Class Form1
         Dim sTableLine As String = sLines(idx)
 
         ' load data from line
-        Dim i As Integer = CInt(14.0 - CDbl(sStimp))
-        Dim dTableSpeed As Double = pelritoUtils.getCSVFieldN(i, sTableLine, ",")
+        Dim iColumn As Integer = 14 - pelritoUtils.ToInt(sStimpNum)
+        Dim dTableSpeed As Double = pelritoUtils.getCSVFieldN(iColumn, sTableLine, ",")
 
         ' Compare speed
         Dim dShotSpeed As Double = pelritoUtils.getCSVFieldN(4, sInitialConditions, ",")
@@ -681,8 +665,7 @@ Public Class Form1
 
         ' A positive result means the ball ended higher than it started. For example, 0.10 to 0.13
         ' gives +0.03.
-        Dim d As Double = ptsShotPath.Last.Z - ptsShotPath.First.Z
-        Return d
+        Return ptsShotPath.Last.Z - ptsShotPath.First.Z
     End Function
 
     ' *********************************************************************************
@@ -705,9 +688,7 @@ Public Class Form1
             End If
         Next
 
-        Dim d As Double
-        d = total
-        Return d
+        Return total
     End Function
 
     ' *********************************************************************************
@@ -755,9 +736,7 @@ Public Class Form1
             Dim dVal As Double
             dVal = CalcHgtChange(ptsShotPath)
 
-            Dim dDelta As Double
-            dDelta = dVal
-            Dim sDelta As String = FormatedinFeet(Math.Abs(dDelta), 2)
+            Dim sDelta As String = FormatedinFeet(Math.Abs(dVal), 2)
 
             Dim sUP As String = "ᴜᴘ"
             Dim sDOWN As String = "ᴅᴏᴡɴ"
@@ -789,9 +768,7 @@ Public Class Form1
             Dim dVal As Double
             dVal = CalcHgtTravel(ptsShotPath)
 
-            Dim dDelta As Double
-            dDelta = dVal
-            Dim sDelta As String = FormatedinFeet(Math.Abs(dDelta), 2)
+            Dim sDelta As String = FormatedinFeet(Math.Abs(dVal), 2)
 
             Dim sUP As String = "ᴜᴘ"
             Dim sDOWN As String = "ᴅᴏᴡɴ"
