@@ -24,9 +24,9 @@ Partial Class frmSettings
     Private Sub InitializeComponent()
         Me.cboLine1 = New System.Windows.Forms.ComboBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
-        Me.CheckBox3 = New System.Windows.Forms.CheckBox()
+        Me.chkOnTop = New System.Windows.Forms.CheckBox()
+        Me.chkScreenHoles = New System.Windows.Forms.CheckBox()
+        Me.chkDisplayHoles = New System.Windows.Forms.CheckBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.chkMove = New System.Windows.Forms.CheckBox()
         Me.lblDn = New System.Windows.Forms.Label()
@@ -36,7 +36,7 @@ Partial Class frmSettings
         Me.lblControl = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtStimp = New System.Windows.Forms.TextBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnSave = New System.Windows.Forms.Button()
         Me.txtMinReportHgt = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.txtLevelText = New System.Windows.Forms.TextBox()
@@ -68,40 +68,40 @@ Partial Class frmSettings
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "Configuration Set"
         '
-        'CheckBox1
+        'chkOnTop
         '
-        Me.CheckBox1.AutoSize = True
-        Me.CheckBox1.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-        Me.CheckBox1.Location = New System.Drawing.Point(25, 223)
-        Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Size = New System.Drawing.Size(162, 25)
-        Me.CheckBox1.TabIndex = 2
-        Me.CheckBox1.Text = "Force AlwaysonTop"
-        Me.CheckBox1.UseVisualStyleBackColor = True
+        Me.chkOnTop.AutoSize = True
+        Me.chkOnTop.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
+        Me.chkOnTop.Location = New System.Drawing.Point(25, 223)
+        Me.chkOnTop.Name = "chkOnTop"
+        Me.chkOnTop.Size = New System.Drawing.Size(162, 25)
+        Me.chkOnTop.TabIndex = 2
+        Me.chkOnTop.Text = "Force AlwaysonTop"
+        Me.chkOnTop.UseVisualStyleBackColor = True
         '
-        'CheckBox2
+        'chkScreenHoles
         '
-        Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Checked = True
-        Me.CheckBox2.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckBox2.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-        Me.CheckBox2.Location = New System.Drawing.Point(25, 249)
-        Me.CheckBox2.Name = "CheckBox2"
-        Me.CheckBox2.Size = New System.Drawing.Size(169, 25)
-        Me.CheckBox2.TabIndex = 3
-        Me.CheckBox2.Text = "Enable Screen Holes"
-        Me.CheckBox2.UseVisualStyleBackColor = True
+        Me.chkScreenHoles.AutoSize = True
+        Me.chkScreenHoles.Checked = True
+        Me.chkScreenHoles.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkScreenHoles.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
+        Me.chkScreenHoles.Location = New System.Drawing.Point(25, 249)
+        Me.chkScreenHoles.Name = "chkScreenHoles"
+        Me.chkScreenHoles.Size = New System.Drawing.Size(169, 25)
+        Me.chkScreenHoles.TabIndex = 3
+        Me.chkScreenHoles.Text = "Enable Screen Holes"
+        Me.chkScreenHoles.UseVisualStyleBackColor = True
         '
-        'CheckBox3
+        'chkDisplayHoles
         '
-        Me.CheckBox3.AutoSize = True
-        Me.CheckBox3.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
-        Me.CheckBox3.Location = New System.Drawing.Point(25, 279)
-        Me.CheckBox3.Name = "CheckBox3"
-        Me.CheckBox3.Size = New System.Drawing.Size(123, 25)
-        Me.CheckBox3.TabIndex = 4
-        Me.CheckBox3.Text = "Display Holes"
-        Me.CheckBox3.UseVisualStyleBackColor = True
+        Me.chkDisplayHoles.AutoSize = True
+        Me.chkDisplayHoles.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point)
+        Me.chkDisplayHoles.Location = New System.Drawing.Point(25, 279)
+        Me.chkDisplayHoles.Name = "chkDisplayHoles"
+        Me.chkDisplayHoles.Size = New System.Drawing.Size(123, 25)
+        Me.chkDisplayHoles.TabIndex = 4
+        Me.chkDisplayHoles.Text = "Display Holes"
+        Me.chkDisplayHoles.UseVisualStyleBackColor = True
         '
         'Panel1
         '
@@ -198,14 +198,14 @@ Partial Class frmSettings
         Me.txtStimp.Size = New System.Drawing.Size(75, 29)
         Me.txtStimp.TabIndex = 7
         '
-        'Button1
+        'btnSave
         '
-        Me.Button1.Location = New System.Drawing.Point(393, 8)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(74, 30)
-        Me.Button1.TabIndex = 8
-        Me.Button1.Text = "Save"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnSave.Location = New System.Drawing.Point(393, 8)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(74, 30)
+        Me.btnSave.TabIndex = 8
+        Me.btnSave.Text = "Save"
+        Me.btnSave.UseVisualStyleBackColor = True
         '
         'txtMinReportHgt
         '
@@ -300,13 +300,13 @@ Partial Class frmSettings
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.txtMinReportHgt)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnSave)
         Me.Controls.Add(Me.txtStimp)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Panel1)
-        Me.Controls.Add(Me.CheckBox3)
-        Me.Controls.Add(Me.CheckBox2)
-        Me.Controls.Add(Me.CheckBox1)
+        Me.Controls.Add(Me.chkDisplayHoles)
+        Me.Controls.Add(Me.chkScreenHoles)
+        Me.Controls.Add(Me.chkOnTop)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.cboLine1)
         Me.Name = "frmSettings"
@@ -320,9 +320,9 @@ Partial Class frmSettings
 
     Friend WithEvents cboLine1 As ComboBox
     Friend WithEvents Label1 As Label
-    Friend WithEvents CheckBox1 As CheckBox
-    Friend WithEvents CheckBox2 As CheckBox
-    Friend WithEvents CheckBox3 As CheckBox
+    Friend WithEvents chkOnTop As CheckBox
+    Friend WithEvents chkScreenHoles As CheckBox
+    Friend WithEvents chkDisplayHoles As CheckBox
     Friend WithEvents Panel1 As Panel
     Friend WithEvents chkMove As CheckBox
     Friend WithEvents lblDn As Label
@@ -332,7 +332,7 @@ Partial Class frmSettings
     Friend WithEvents lblControl As Label
     Friend WithEvents Label2 As Label
     Friend WithEvents txtStimp As TextBox
-    Friend WithEvents Button1 As Button
+    Friend WithEvents btnSave As Button
     Friend WithEvents txtMinReportHgt As TextBox
     Friend WithEvents Label3 As Label
     Friend WithEvents txtLevelText As TextBox

@@ -65,8 +65,8 @@ Public Class frmSettings
         RaiseEvent eRefreshSettings("ALL")
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
-        If Me.CheckBox1.Checked = True Then
+    Private Sub chkOnTop_CheckedChanged(sender As Object, e As EventArgs) Handles chkOnTop.CheckedChanged
+        If Me.chkOnTop.Checked = True Then
             ' Listeners run before the file is written, so they get the new state only from the
             ' event argument.
             RaiseEvent eRefreshSettings("ONTOP-ON")
@@ -76,15 +76,15 @@ Public Class frmSettings
             setLocalSettings("ONTOP", "False")
         End If
     End Sub
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
-        If Me.CheckBox2.Checked = True Then
+    Private Sub chkScreenHoles_CheckedChanged(sender As Object, e As EventArgs) Handles chkScreenHoles.CheckedChanged
+        If Me.chkScreenHoles.Checked = True Then
             RaiseEvent eRefreshSettings("HOLES-ON")
         Else
             RaiseEvent eRefreshSettings("HOLES-OFF")
         End If
     End Sub
-    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
-        If Me.CheckBox3.Checked = True Then
+    Private Sub chkDisplayHoles_CheckedChanged(sender As Object, e As EventArgs) Handles chkDisplayHoles.CheckedChanged
+        If Me.chkDisplayHoles.Checked = True Then
             RaiseEvent eRefreshSettings("HOLEPIC-ON")
         Else
             RaiseEvent eRefreshSettings("HOLEPIC-OFF")
@@ -117,7 +117,7 @@ Public Class frmSettings
         RaiseEvent eRefreshSettings("ALL")
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         SaveSettings()
     End Sub
 

@@ -37,7 +37,7 @@ Public Class SettingsWindowTests
             s.txtLevelText.Text = "Flat, even"
             s.txtMinReportBrk.Text = "0.2"
             s.txtStraightText.Text = "Dead"
-            s.Button1.PerformClick()
+            s.btnSave.PerformClick()
             Overlay.Pump(300)
             Assert.Equal("Flat, even", Overlay.Saved("PuttLevelLabel"))
             Assert.Equal({"Flat, even", "Dead", "131.4%"}, {o.Form.lblH1.Text, o.Form.lblV1.Text, o.Form.lblH2.Text})
@@ -48,10 +48,10 @@ Public Class SettingsWindowTests
     Public Sub ForceAlwaysOnTopSetsTopMostAndSavesIt()
         Using o As New Overlay("Heading")
             Dim s As frmSettings = o.Settings()
-            s.CheckBox1.Checked = True
+            s.chkOnTop.Checked = True
             Assert.True(o.Form.TopMost)
             Assert.Equal("True", Overlay.Saved("ONTOP"))
-            s.CheckBox1.Checked = False
+            s.chkOnTop.Checked = False
             Assert.False(o.Form.TopMost)
             Assert.Equal("False", Overlay.Saved("ONTOP"))
         End Using
@@ -64,9 +64,9 @@ Public Class SettingsWindowTests
             Dim pts() As Point = {f.picHole.Location + New Size(5, 5), f.picHole2.Location + New Size(5, 5)}
             Assert.All(pts, Sub(pt) Assert.False(f.Region.IsVisible(pt)))
             Dim s As frmSettings = o.Settings()
-            s.CheckBox2.Checked = False
+            s.chkScreenHoles.Checked = False
             Assert.All(pts, Sub(pt) Assert.True(f.Region.IsVisible(pt)))
-            s.CheckBox2.Checked = True
+            s.chkScreenHoles.Checked = True
             Assert.All(pts, Sub(pt) Assert.False(f.Region.IsVisible(pt)))
         End Using
     End Sub
@@ -76,10 +76,10 @@ Public Class SettingsWindowTests
         Using o As New Overlay("Heading")
             Dim f As Form1 = o.Form
             Dim s As frmSettings = o.Settings()
-            s.CheckBox3.Checked = True
+            s.chkDisplayHoles.Checked = True
             Assert.True(f.picHole.Visible And f.picHole2.Visible)
             Assert.Equal(BorderStyle.FixedSingle, f.lblV4.BorderStyle)
-            s.CheckBox3.Checked = False
+            s.chkDisplayHoles.Checked = False
             Assert.False(f.picHole.Visible Or f.picHole2.Visible)
             Assert.Equal(BorderStyle.None, f.lblV4.BorderStyle)
         End Using
