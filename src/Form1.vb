@@ -486,7 +486,7 @@ Public Class Form1
         ' clean up
         If Not _frmSettings Is Nothing Then
             ' A closed settings window is disposed, so a new one is made rather than reusing it.
-            If _frmSettings._isDisposed Then _frmSettings = Nothing
+            If _frmSettings._isClosed Then _frmSettings = Nothing
         End If
 
         ' open settings window

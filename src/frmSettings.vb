@@ -2,7 +2,7 @@ Public Class frmSettings
     Inherits Form
 
     Public Event eRefreshSettings(ByVal sSpecificSetting As String)
-    Public _isDisposed As Boolean = False
+    Public _isClosed As Boolean = False
 
     Private Function getLocalSettings(ByVal s As String) As String
         Dim sFile As String = pelritoUtils.getAppPath & "\PuttFrameResources\PuttFrameSettings.txt"
@@ -32,9 +32,8 @@ Public Class frmSettings
         cboLine1.Enabled = True
 
 
-        ' Cleared on load and set on FormClosing, so this flag tracks whether the window is open,
-        ' not whether the form object is disposed.
-        _isDisposed = False
+        ' Cleared on load and set on FormClosing, so this flag tracks whether the window is open.
+        _isClosed = False
         txtStimp.Text = getLocalSettings("STIMP")
         txtMinReportHgt.Text = getLocalSettings("PuttMinReportedHgtChange")
         txtLevelText.Text = getLocalSettings("PuttLevelLabel")
@@ -51,7 +50,7 @@ Public Class frmSettings
     End Sub
 
     Private Sub frmSettings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        _isDisposed = True
+        _isClosed = True
     End Sub
 
     Private Sub cboLine1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboLine1.SelectedIndexChanged
